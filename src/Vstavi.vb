@@ -1,0 +1,3 @@
+Public Class Vstavi
+
+End Class

@@ -1,0 +1,43 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Each test starts MAIN, as the program does, on a database file of its own.</summary>
+Public MustInherit Class Test_z_Bazo
+    Implements IDisposable
+
+    Public Sub New()
+        Prog_Baza = Path.Combine(Path.GetTempPath(), "kiwi_test_" & Guid.NewGuid().ToString() & ".kiwi")
+    End Sub
+
+    ''' <summary>The program's default instances, as Prog sees them.</summary>
+    Protected ReadOnly Property MAIN As Kiwi_Application_Restarter.MAIN
+        Get
+            Return Kiwi_Application_Restarter.My.MyProject.Forms.MAIN
+        End Get
+    End Property
+
+    Protected ReadOnly Property Vstavi As Kiwi_Application_Restarter.Vstavi
+        Get
+            Return Kiwi_Application_Restarter.My.MyProject.Forms.Vstavi
+        End Get
+    End Property
+
+    Protected Sub SQL(ByVal Ukaz As String)
+        Using c As New SQLiteConnection("Data Source=" & Prog_Baza)
+            c.Open()
+            Using k = c.CreateCommand()
+                k.CommandText = Ukaz
+                k.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Protected Function Barva_Slike(ByVal Vrstica As Integer) As Color
+        Return CType(MAIN.DataGridView3.Rows(Vrstica).Cells("slika_aktiven").Value, Bitmap).GetPixel(8, 8)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MAIN.Close()
+        File.Delete(Prog_Baza)
+    End Sub
+
+End Class

@@ -28,6 +28,7 @@ Partial Class MAIN
         Me.slika_ikona = New System.Windows.Forms.DataGridViewImageColumn()
         Me.slika_aktiven = New System.Windows.Forms.DataGridViewImageColumn()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton4 = New System.Windows.Forms.ToolStripButton()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
@@ -88,8 +89,14 @@ Partial Class MAIN
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton2, Me.ToolStripButton4})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton2, Me.ToolStripButton4})
         Me.ToolStrip1.Name = "ToolStrip1"
+        '
+        'ToolStripButton1
+        '
+        Me.ToolStripButton1.Image = Global.Kiwi_Application_Restarter.My.Resources.a_dodaj
+        Me.ToolStripButton1.Name = "ToolStripButton1"
+        Me.ToolStripButton1.Text = "Add"
         '
         'ToolStripButton2
         '
@@ -142,6 +149,7 @@ Partial Class MAIN
     Friend WithEvents slika_ikona As System.Windows.Forms.DataGridViewImageColumn
     Friend WithEvents slika_aktiven As System.Windows.Forms.DataGridViewImageColumn
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip

@@ -18,4 +18,23 @@ Public Class MAIN
 
     End Sub
 
+    Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton1.Click
+        Vstavi.Napolni(False, 0, "", "", "", "", False, False)
+        Vstavi.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton2.Click
+        DataRowView_Opazovani_Procesi = Currency_Opazovani_Procesi.Current
+        With DataRowView_Opazovani_Procesi
+            Vstavi.Napolni(True, .Item("proces_baza_id"), .Item("proces_ime"), .Item("proces_opis"), .Item("proces_full_path"), .Item("proces_stikala"), .Item("proces_restart"), .Item("proces_notify"))
+        End With
+        Vstavi.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButton4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton4.Click
+        DataRowView_Opazovani_Procesi = Currency_Opazovani_Procesi.Current
+        Dim Ime As String = DataRowView_Opazovani_Procesi("proces_ime")
+        If MsgBox("Stop monitoring " & Ime & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then Brisi_Proces(Ime)
+    End Sub
+
 End Class

@@ -31,6 +31,30 @@ Public MustInherit Class Test_z_Bazo
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Runs Dejanje and answers, as a user would, the modal window (Vstavi or a message box) that
+    ''' it opens.
+    ''' </summary>
+    Protected Sub Odgovori(ByVal Odgovor As Action(Of Form), ByVal Dejanje As Action)
+        Dim Odgovorjeno As Boolean = False
+        Dim Ob_Mirovanju As EventHandler =
+            Sub(s, e)
+                For Each f As Form In Application.OpenForms
+                    If Not Odgovorjeno AndAlso f.Modal AndAlso f.Visible Then
+                        Odgovorjeno = True
+                        f.BeginInvoke(Odgovor, f)
+                    End If
+                Next
+            End Sub
+        AddHandler Application.Idle, Ob_Mirovanju
+        Try
+            Dejanje()
+        Finally
+            RemoveHandler Application.Idle, Ob_Mirovanju
+        End Try
+        Assert.True(Odgovorjeno)
+    End Sub
+
     Protected Function Barva_Slike(ByVal Vrstica As Integer) As Color
         Return CType(MAIN.DataGridView3.Rows(Vrstica).Cells("slika_aktiven").Value, Bitmap).GetPixel(8, 8)
     End Function

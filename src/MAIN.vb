@@ -37,4 +37,31 @@ Public Class MAIN
         If MsgBox("Stop monitoring " & Ime & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then Brisi_Proces(Ime)
     End Sub
 
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        If TabControl1.SelectedTab Is TabPage2 Then ToolStripButton5_Click(sender, e)
+    End Sub
+
+    Private Sub ToolStripButton5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton5.Click
+
+        'Tabela je vsakič nova, zato jo vsakič znova pripni
+        Posodobi_Tabelo_Aktivnih_Procesov()
+        DataGridView1.DataSource = Tabela_Aktivni_Procesi
+        Currency_Aktivni_Procesi = DataGridView1.BindingContext(Tabela_Aktivni_Procesi)
+
+        Dim Glave() As String = {"ID", "Name", "Description", "Memory (KB)", "Peak memory (KB)", "CPU seconds", "CPU milliseconds", "Minutes running", "Full path"}
+        For i = 0 To Glave.Length - 1
+            DataGridView1.Columns(i).HeaderText = Glave(i)
+        Next
+        DataGridView1.Columns("proces_cpu_time_milisekunde").Visible = False
+
+    End Sub
+
+    Private Sub ToolStripButton6_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton6.Click
+        DataRowView_Aktivni_Procesi = Currency_Aktivni_Procesi.Current
+        With DataRowView_Aktivni_Procesi
+            Vstavi.Napolni(False, 0, .Item("proces_ime"), .Item("proces_opis").ToString, .Item("proces_full_path").ToString, "", False, False)
+        End With
+        Vstavi.ShowDialog()
+    End Sub
+
 End Class

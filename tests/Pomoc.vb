@@ -59,8 +59,20 @@ Public MustInherit Class Test_z_Bazo
         Return CType(MAIN.DataGridView3.Rows(Vrstica).Cells("slika_aktiven").Value, Bitmap).GetPixel(8, 8)
     End Function
 
+    ''' <summary>A copy of /bin/sleep under a name of its own, since running is judged by process name.</summary>
+    Protected ReadOnly Spanec As String = Path.Combine(Path.GetTempPath(), "kiwi_spanec")
+
+    Protected Function Zazeni_Spanca() As Process
+        If Not File.Exists(Spanec) Then File.Copy("/bin/sleep", Spanec)
+        Return Process.Start(Spanec, "600")
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         MAIN.Close()
+        For Each p In Process.GetProcessesByName("kiwi_spanec")
+            p.Kill()
+            p.WaitForExit()
+        Next
         File.Delete(Prog_Baza)
     End Sub
 

@@ -36,6 +36,15 @@ Partial Class MAIN
         Me.ToolStrip2 = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButton5 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton6 = New System.Windows.Forms.ToolStripButton()
+        Me.TabPage3 = New System.Windows.Forms.TabPage()
+        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.TabPage4 = New System.Windows.Forms.TabPage()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.NumericUpDown1 = New System.Windows.Forms.NumericUpDown()
+        Me.CheckBox1 = New System.Windows.Forms.CheckBox()
+        Me.ImageList3 = New System.Windows.Forms.ImageList(Me.components)
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
         Me.TabControl1.SuspendLayout()
@@ -45,6 +54,9 @@ Partial Class MAIN
         Me.TabPage2.SuspendLayout()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ToolStrip2.SuspendLayout()
+        Me.TabPage3.SuspendLayout()
+        Me.TabPage4.SuspendLayout()
+        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.StatusStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -61,10 +73,21 @@ Partial Class MAIN
         Me.ImageList2.Images.Add(Global.Kiwi_Application_Restarter.My.Resources.a_ok)
         Me.ImageList2.Images.Add(Global.Kiwi_Application_Restarter.My.Resources.ErrorCircle_32x32)
         '
+        'ImageList3
+        '
+        Me.ImageList3.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.ImageList3.Images.Add(Global.Kiwi_Application_Restarter.My.Resources.application_cascade)
+        Me.ImageList3.Images.Add(Global.Kiwi_Application_Restarter.My.Resources.process_explorer)
+        Me.ImageList3.Images.Add(Global.Kiwi_Application_Restarter.My.Resources.dnevnik2)
+        Me.ImageList3.Images.Add(Global.Kiwi_Application_Restarter.My.Resources.kiwi2)
+        '
         'TabControl1
         '
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage2)
+        Me.TabControl1.Controls.Add(Me.TabPage3)
+        Me.TabControl1.Controls.Add(Me.TabPage4)
+        Me.TabControl1.ImageList = Me.ImageList3
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabControl1.Name = "TabControl1"
         '
@@ -72,6 +95,7 @@ Partial Class MAIN
         '
         Me.TabPage1.Controls.Add(Me.DataGridView3)
         Me.TabPage1.Controls.Add(Me.ToolStrip1)
+        Me.TabPage1.ImageIndex = 0
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Text = "Monitored applications"
         '
@@ -123,6 +147,7 @@ Partial Class MAIN
         '
         Me.TabPage2.Controls.Add(Me.DataGridView1)
         Me.TabPage2.Controls.Add(Me.ToolStrip2)
+        Me.TabPage2.ImageIndex = 1
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Text = "Running processes"
         '
@@ -154,6 +179,58 @@ Partial Class MAIN
         Me.ToolStripButton6.Name = "ToolStripButton6"
         Me.ToolStripButton6.Text = "Monitor this application"
         '
+        'TabPage3
+        '
+        Me.TabPage3.Controls.Add(Me.TextBox1)
+        Me.TabPage3.ImageIndex = 2
+        Me.TabPage3.Name = "TabPage3"
+        Me.TabPage3.Text = "Log"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TextBox1.Multiline = True
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.ReadOnly = True
+        Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        '
+        'TabPage4
+        '
+        Me.TabPage4.Controls.Add(Me.Label1)
+        Me.TabPage4.Controls.Add(Me.NumericUpDown1)
+        Me.TabPage4.Controls.Add(Me.CheckBox1)
+        Me.TabPage4.ImageIndex = 3
+        Me.TabPage4.Name = "TabPage4"
+        Me.TabPage4.Text = "Settings"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(12, 20)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Text = "Refresh interval (seconds):"
+        '
+        'NumericUpDown1
+        '
+        Me.NumericUpDown1.Location = New System.Drawing.Point(180, 18)
+        Me.NumericUpDown1.Maximum = New Decimal(New Integer() {3600, 0, 0, 0})
+        Me.NumericUpDown1.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.NumericUpDown1.Name = "NumericUpDown1"
+        Me.NumericUpDown1.Size = New System.Drawing.Size(70, 20)
+        '
+        'CheckBox1
+        '
+        Me.CheckBox1.AutoSize = True
+        Me.CheckBox1.Location = New System.Drawing.Point(12, 55)
+        Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Text = "Start with Windows"
+        '
+        'NotifyIcon1
+        '
+        Me.NotifyIcon1.Icon = System.Drawing.Icon.FromHandle(Global.Kiwi_Application_Restarter.My.Resources.kiwi.GetHicon())
+        Me.NotifyIcon1.Text = "Kiwi Application Restarter"
+        Me.NotifyIcon1.Visible = True
+        '
         'StatusStrip1
         '
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1})
@@ -183,6 +260,11 @@ Partial Class MAIN
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ToolStrip2.ResumeLayout(False)
         Me.ToolStrip2.PerformLayout()
+        Me.TabPage3.ResumeLayout(False)
+        Me.TabPage3.PerformLayout()
+        Me.TabPage4.ResumeLayout(False)
+        Me.TabPage4.PerformLayout()
+        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.StatusStrip1.ResumeLayout(False)
         Me.StatusStrip1.PerformLayout()
         Me.ResumeLayout(False)
@@ -206,6 +288,15 @@ Partial Class MAIN
     Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ImageList3 As System.Windows.Forms.ImageList
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
 End Class

@@ -16,6 +16,69 @@ Public Class MAIN
         Posodobi_Ikone_Opazovanih_Procesov()
         Preveri_Procese()
 
+        'Nastavitve in opazovanje
+        NumericUpDown1.Value = My.Settings.Refresh_Timer
+        AddHandler NumericUpDown1.ValueChanged, AddressOf NumericUpDown1_ValueChanged
+        CheckBox1.Checked = My.Settings.Start_with_Windows
+        Timer1.Interval = My.Settings.Refresh_Timer * 1000
+        Timer1.Start()
+
+    End Sub
+
+    Friend Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
+
+        'Pot tekočih procesov ostane ažurna
+        For Each Vrstica As DataRow In Tabela_Opazovani_Procesi.Rows
+            If Dobi_Podatek_za_Aktivnost_Procesa(Vrstica("proces_ime")) = True Then Dobi_Proces_Full_Path(Vrstica("proces_ime"))
+        Next
+
+        'Ponovno branje iz baze, izbrana vrstica ostane
+        Dim Pozicija As Integer = Currency_Opazovani_Procesi.Position
+        Posodobi_Tabelo_Opazovanih_Procesov()
+        Posodobi_Ikone_Opazovanih_Procesov()
+        Currency_Opazovani_Procesi.Position = Pozicija
+
+        'Ponovni zagon ustavljenih
+        For Each Vrstica As DataRow In Tabela_Opazovani_Procesi.Rows
+            If Vrstica("proces_restart") = True AndAlso Dobi_Podatek_za_Aktivnost_Procesa(Vrstica("proces_ime")) = False Then
+                Try
+                    Process.Start(Vrstica("proces_full_path"), Vrstica("proces_stikala"))
+                    Vpisi_v_Dnevnik(1, "Application restarted", Vrstica("proces_ime") & " was started again from " & Vrstica("proces_full_path"))
+                    If Vrstica("proces_notify") = True AndAlso Balon_Zaprt = True Then
+                        Balon_Zaprt = False
+                        NotifyIcon1.ShowBalloonTip(5000, "Application restarted", Vrstica("proces_ime") & " was started again.", ToolTipIcon.Info)
+                    End If
+                Catch ex As Exception
+                    Vpisi_v_Dnevnik(2, "Error starting an application", Vrstica("proces_ime") & ": " & ex.Message)
+                End Try
+            End If
+        Next
+
+        Preveri_Procese()
+
+    End Sub
+
+    Private Sub NotifyIcon1_BalloonTipClosed(ByVal sender As Object, ByVal e As EventArgs) Handles NotifyIcon1.BalloonTipClosed, NotifyIcon1.BalloonTipClicked
+        Balon_Zaprt = True
+    End Sub
+
+    Private Sub NumericUpDown1_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+        My.Settings.Refresh_Timer = NumericUpDown1.Value
+        Timer1.Interval = My.Settings.Refresh_Timer * 1000
+    End Sub
+
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox1.CheckedChanged
+
+        My.Settings.Start_with_Windows = CheckBox1.Checked
+
+        Dim Kljuc As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+        If CheckBox1.Checked = True Then
+            Kljuc.SetValue("Kiwi Application Restarter", Application.ExecutablePath)
+        Else
+            Kljuc.DeleteValue("Kiwi Application Restarter", False)
+        End If
+        Kljuc.Close()
+
     End Sub
 
     Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton1.Click
@@ -39,6 +102,10 @@ Public Class MAIN
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedTab Is TabPage2 Then ToolStripButton5_Click(sender, e)
+        If TabControl1.SelectedTab Is TabPage3 Then
+            Posodobi_Dnevnik()
+            TextBox1.Text = Dnevnik_Vsebina
+        End If
     End Sub
 
     Private Sub ToolStripButton5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton5.Click

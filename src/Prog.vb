@@ -627,6 +627,74 @@ Module Prog
 
     End Sub
 
+    ''' <summary>
+    ''' Writes one kiwi_Dnevnik entry stamped with the current time: type 1 for a restart, 2 for a
+    ''' start that failed.
+    ''' </summary>
+    Public Sub Vpisi_v_Dnevnik(ByVal Tip As Integer, ByVal Naslov As String, ByVal Opis As String)
+
+        Try
+
+            'Odpiranje
+            If conn.State = ConnectionState.Open Then conn.Close()
+            conn.ConnectionString = "Data Source=" & Prog_Baza & ";New=False;Version=3;UTF8Encoding=True;"
+            conn.Open()
+
+            cmd = conn.CreateCommand
+
+            'Ustvarjanje
+            cmd.CommandText = "INSERT INTO kiwi_Dnevnik (dnevnik_tip, dnevnik_timestamp, dnevnik_naslov, dnevnik_opis) VALUES (@tip, @cas, @naslov, @opis);"
+            cmd.Parameters.AddWithValue("@tip", Tip)
+            cmd.Parameters.AddWithValue("@cas", Now.ToString("yyyy-MM-dd HH:mm:ss"))
+            cmd.Parameters.AddWithValue("@naslov", Naslov)
+            cmd.Parameters.AddWithValue("@opis", Opis)
+
+            'Izvedba
+            cmd.ExecuteNonQuery()
+
+        Catch ex As Exception
+        Finally
+            cmd.Dispose()
+            conn.Close()
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Reads every kiwi_Dnevnik entry, newest first, into Dnevnik_Vsebina as text.
+    ''' </summary>
+    Public Sub Posodobi_Dnevnik()
+
+        Dnevnik_Vsebina = ""
+
+        Try
+
+            'Odpiranje
+            If conn.State = ConnectionState.Open Then conn.Close()
+            conn.ConnectionString = "Data Source=" & Prog_Baza & ";New=False;Version=3;UTF8Encoding=True;"
+            conn.Open()
+
+            cmd = conn.CreateCommand
+            cmd.CommandText = "SELECT dnevnik_timestamp, dnevnik_naslov, dnevnik_opis FROM kiwi_Dnevnik ORDER BY id DESC;"
+
+            'Izvedba
+            rd = cmd.ExecuteReader
+
+            Do While rd.Read
+                Dnevnik_Vsebina &= rd("dnevnik_timestamp") & "  " & rd("dnevnik_naslov") & vbNewLine & rd("dnevnik_opis") & vbNewLine & vbNewLine
+            Loop
+
+            rd.Close()
+
+        Catch ex As Exception
+            MsgBox("Error loading the log!" & vbNewLine & vbNewLine & ex.ToString, MsgBoxStyle.Critical)
+        Finally
+            cmd.Dispose()
+            conn.Close()
+        End Try
+
+    End Sub
+
     Public Function Filtriraj_SQL(ByVal Vsebina As String)
 
         Dim new_data As String

@@ -64,7 +64,9 @@ Public MustInherit Class Test_z_Bazo
 
     Protected Function Zazeni_Spanca() As Process
         If Not File.Exists(Spanec) Then File.Copy("/bin/sleep", Spanec)
-        Return Process.Start(Spanec, "600")
+        Dim Proces = Process.Start(Spanec, "600")
+        Threading.Thread.Sleep(300) 'do exec ima proces še ime testa
+        Return Proces
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -18,6 +18,7 @@ Public Class MAIN
 
         'Nastavitve in opazovanje
         NumericUpDown1.Value = My.Settings.Refresh_Timer
+        'Šele zdaj: Minimum v InitializeComponent že sproži ValueChanged in bi prepisal nastavitev
         AddHandler NumericUpDown1.ValueChanged, AddressOf NumericUpDown1_ValueChanged
         CheckBox1.Checked = My.Settings.Start_with_Windows
         Timer1.Interval = My.Settings.Refresh_Timer * 1000

@@ -5,6 +5,7 @@ Public Class Seznam_Test
     Public Sub Zagon_ustvari_bazo_in_pokaze_opazovane_procese()
         MAIN.Show()
         Assert.True(File.Exists(Prog_Baza))
+        Assert.False(Kiwi_Application_Restarter.My.Settings.Kiwi_Upgrade_Settings)
         Assert.Equal("Monitored applications: 0", MAIN.ToolStripStatusLabel1.Text)
         Assert.False(MAIN.ToolStripButton2.Enabled)
         Assert.False(MAIN.ToolStripButton4.Enabled)

@@ -30,7 +30,7 @@ Public Class MAIN
 
         'Pot tekočih procesov ostane ažurna
         For Each Vrstica As DataRow In Tabela_Opazovani_Procesi.Rows
-            If Dobi_Podatek_za_Aktivnost_Procesa(Vrstica("proces_ime")) = True Then Dobi_Proces_Full_Path(Vrstica("proces_ime"))
+            Dobi_Proces_Full_Path(Vrstica("proces_ime"))
         Next
 
         'Ponovno branje iz baze, izbrana vrstica ostane

@@ -203,7 +203,10 @@ Module Prog
             Dim ico As System.Drawing.Icon = System.Drawing.Icon.ExtractAssociatedIcon(File_Full_Path)
 
             'Draw icon
-            CompileWinWalkGraphics.DrawImage(ico.ToBitmap, 0, 0, Velikost_Piksli, Velikost_Piksli)
+            Using Slika_Ikone As Bitmap = ico.ToBitmap
+                CompileWinWalkGraphics.DrawImage(Slika_Ikone, 0, 0, Velikost_Piksli, Velikost_Piksli)
+            End Using
+            ico.Dispose()
 
             'Return image
             Return CompileWinWalkBitmap
@@ -219,6 +222,8 @@ Module Prog
             CompileWinWalkGraphics.DrawImage(MAIN.ImageList1.Images(2), 0, 0, 16, 16)
             Return CompileWinWalkBitmap
 
+        Finally
+            CompileWinWalkGraphics.Dispose()
 
         End Try
 
@@ -233,7 +238,10 @@ Module Prog
     Public Function Dobi_Podatek_za_Aktivnost_Procesa(ByVal Ime_Procesa As String)
 
         For Each prc As Process In Process.GetProcesses
-            If prc.ProcessName.ToString = Ime_Procesa Then Return True
+            Try
+                If prc.ProcessName.ToString = Ime_Procesa Then Return True
+            Catch ex As Exception
+            End Try
         Next
 
         'Vrni, da ni aktiven
@@ -422,6 +430,9 @@ Module Prog
             .Columns(3).SortMode = DataGridViewColumnSortMode.NotSortable
             .Columns(4).SortMode = DataGridViewColumnSortMode.NotSortable
             .Columns(5).SortMode = DataGridViewColumnSortMode.NotSortable
+            .Columns(6).SortMode = DataGridViewColumnSortMode.NotSortable
+            .Columns(7).SortMode = DataGridViewColumnSortMode.NotSortable
+            .Columns(8).SortMode = DataGridViewColumnSortMode.NotSortable
 
         End With
 
@@ -537,12 +548,10 @@ Module Prog
 
                 'Ustvarjanje
                 q = "INSERT INTO kiwi_Procesi (proces_ime, proces_opis, proces_full_path, proces_stikala, proces_restart, proces_notify) VALUES (@ime, @opis, @pot, @stikala, @restart, @notify); "
-                ' On insert, apostrophes are stripped from all four text values, so "it's" is
-                ' stored as "its".
-                cmd.Parameters.AddWithValue("@ime", Filtriraj_SQL(Ime))
-                cmd.Parameters.AddWithValue("@opis", Filtriraj_SQL(Opis))
-                cmd.Parameters.AddWithValue("@pot", Filtriraj_SQL(Pot))
-                cmd.Parameters.AddWithValue("@stikala", Filtriraj_SQL(Stikala))
+                cmd.Parameters.AddWithValue("@ime", Ime)
+                cmd.Parameters.AddWithValue("@opis", Opis)
+                cmd.Parameters.AddWithValue("@pot", Pot)
+                cmd.Parameters.AddWithValue("@stikala", Stikala)
                 ' Restart and notify come from the Vstavi form's two checkboxes, not from the
                 ' arguments, so that form must hold the values being saved.
                 cmd.Parameters.AddWithValue("@restart", CStr(Vstavi.CheckBox1.Checked))
@@ -716,19 +725,19 @@ Module Prog
         Dim proces_full_path As String = ""
 
         For Each prc As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
-            If prc.ProcessName.ToString = Proces_Ime Then
-                Try
+            Try
+                If prc.ProcessName.ToString = Proces_Ime Then
 
                     Dim moduleitem As ProcessModule = CType(prc.Modules(0), ProcessModule)
                     proces_full_path = moduleitem.FileVersionInfo.FileName
 
                     Exit For
 
-                Catch ex As Exception
+                End If
 
-                End Try
+            Catch ex As Exception
 
-            End If
+            End Try
 
         Next
 
@@ -795,19 +804,19 @@ Module Prog
         Dim proces_opis As String = ""
 
         For Each prc As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
-            If prc.ProcessName.ToString = Proces_Ime Then
-                Try
+            Try
+                If prc.ProcessName.ToString = Proces_Ime Then
 
                     Dim moduleitem As ProcessModule = CType(prc.Modules(0), ProcessModule)
                     proces_opis = moduleitem.FileVersionInfo.FileDescription
 
                     Exit For
 
-                Catch ex As Exception
+                End If
 
-                End Try
+            Catch ex As Exception
 
-            End If
+            End Try
 
         Next
 

@@ -12,7 +12,7 @@ Public Class Seznam_Test
         MAIN.Close()
 
         SQL("INSERT INTO kiwi_Procesi (proces_ime, proces_opis, proces_restart) VALUES ('" & Process.GetCurrentProcess().ProcessName & "', 'This test', 'True');" &
-            "INSERT INTO kiwi_Procesi (proces_ime, proces_opis) VALUES ('kiwi_nothing', 'Not running');" &
+            "INSERT INTO kiwi_Procesi (proces_ime, proces_opis, proces_stikala) VALUES ('kiwi_nothing', 'Not running', '-b');" &
             "INSERT INTO kiwi_Dnevnik (dnevnik_naslov) VALUES ('second table');")
         MAIN.Show()
         Assert.Equal("Monitored applications: 2", MAIN.ToolStripStatusLabel1.Text)
@@ -22,6 +22,13 @@ Public Class Seznam_Test
         Assert.Equal(True, MAIN.DataGridView3.Rows(1).Cells("proces_restart").Value)
         Assert.Equal(Color.FromArgb(208, 32, 32), Barva_Slike(0))
         Assert.Equal(Color.FromArgb(46, 158, 46), Barva_Slike(1))
+
+        'Klik na glavo stolpca Parameters vrstic ne premeša: ikone in stanje sledijo vrsticam tabele
+        GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(
+            MAIN.DataGridView3, {New DataGridViewCellMouseEventArgs(6, -1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        MAIN.Timer1_Tick(Nothing, EventArgs.Empty)
+        Assert.Equal("kiwi_nothing", MAIN.DataGridView3.Rows(0).Cells("proces_ime").Value)
+        Assert.Equal(Color.FromArgb(208, 32, 32), Barva_Slike(0))
     End Sub
 
 End Class

@@ -190,12 +190,12 @@ Module Prog
     ''' </summary>
     Public Function Obdelaj_Sliko(ByVal File_Full_Path As String, ByVal Velikost_Piksli As Integer)
 
-        Dim CompileWinWalkBitmap As New Bitmap(Velikost_Piksli, Velikost_Piksli)
+        Dim Bitmap_Slike As New Bitmap(Velikost_Piksli, Velikost_Piksli)
 
         'Create Graphics for the bitmap
-        Dim CompileWinWalkGraphics As Graphics
-        CompileWinWalkGraphics = Graphics.FromImage(CompileWinWalkBitmap)
-        CompileWinWalkGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBilinear
+        Dim Grafika_Slike As Graphics
+        Grafika_Slike = Graphics.FromImage(Bitmap_Slike)
+        Grafika_Slike.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBilinear
 
         Try
 
@@ -204,26 +204,26 @@ Module Prog
 
             'Draw icon
             Using Slika_Ikone As Bitmap = ico.ToBitmap
-                CompileWinWalkGraphics.DrawImage(Slika_Ikone, 0, 0, Velikost_Piksli, Velikost_Piksli)
+                Grafika_Slike.DrawImage(Slika_Ikone, 0, 0, Velikost_Piksli, Velikost_Piksli)
             End Using
             ico.Dispose()
 
             'Return image
-            Return CompileWinWalkBitmap
+            Return Bitmap_Slike
 
         Catch ex As Exception
 
             'Če pride do napake zarad velikosti piksla pobarvam kvadratek z barvo ozadja ListView1
             If Velikost_Piksli = 28 Then
-                CompileWinWalkGraphics.DrawImage(MAIN.ImageList1.Images(2), 0, 0, 28, 28)
-                Return CompileWinWalkBitmap
+                Grafika_Slike.DrawImage(MAIN.ImageList1.Images(2), 0, 0, 28, 28)
+                Return Bitmap_Slike
             End If
 
-            CompileWinWalkGraphics.DrawImage(MAIN.ImageList1.Images(2), 0, 0, 16, 16)
-            Return CompileWinWalkBitmap
+            Grafika_Slike.DrawImage(MAIN.ImageList1.Images(2), 0, 0, 16, 16)
+            Return Bitmap_Slike
 
         Finally
-            CompileWinWalkGraphics.Dispose()
+            Grafika_Slike.Dispose()
 
         End Try
 

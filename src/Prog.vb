@@ -215,7 +215,7 @@ Module Prog
 
             'Če pride do napake zarad velikosti piksla pobarvam kvadratek z barvo ozadja ListView1
             If Velikost_Piksli = 28 Then
-                Grafika_Slike.DrawImage(MAIN.ImageList1.Images(2), 0, 0, 28, 28)
+                Grafika_Slike.DrawImage(MAIN.ImageList1.Images(2), 0, 0, Velikost_Piksli, Velikost_Piksli)
                 Return Bitmap_Slike
             End If
 

@@ -239,7 +239,7 @@ Module Prog
 
         For Each prc As Process In Process.GetProcesses
             Try
-                If prc.ProcessName.ToString = Ime_Procesa Then Return True
+                If prc.ProcessName = Ime_Procesa Then Return True
             Catch ex As Exception
             End Try
         Next
@@ -726,9 +726,9 @@ Module Prog
 
         For Each prc As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
             Try
-                If prc.ProcessName.ToString = Proces_Ime Then
+                If prc.ProcessName = Proces_Ime Then
 
-                    Dim moduleitem As ProcessModule = CType(prc.Modules(0), ProcessModule)
+                    Dim moduleitem As ProcessModule = prc.Modules(0)
                     proces_full_path = moduleitem.FileVersionInfo.FileName
 
                     Exit For
@@ -805,9 +805,9 @@ Module Prog
 
         For Each prc As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
             Try
-                If prc.ProcessName.ToString = Proces_Ime Then
+                If prc.ProcessName = Proces_Ime Then
 
-                    Dim moduleitem As ProcessModule = CType(prc.Modules(0), ProcessModule)
+                    Dim moduleitem As ProcessModule = prc.Modules(0)
                     proces_opis = moduleitem.FileVersionInfo.FileDescription
 
                     Exit For

@@ -137,7 +137,7 @@ Module Prog
                         'proces_cpu_time_milisekunde
                         row("proces_cpu_time_milisekunde") = processlist(i).TotalProcessorTime.TotalMilliseconds / Environment.ProcessorCount
 
-                        'Get the full path os the executable
+                        'Get the full path of the executable
                         Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(processlist(i).Id) 'Proces ID.
                         ' Modules(0) is the main module, whose file gives the path and
                         ' description. Reading it throws when the process's modules are not
